@@ -28,6 +28,13 @@ Namespace FlSigCaptLib
   End Enum
 
   ''' <summary>
+  ''' The base of IDynamicCapture3. Its COM IID can't be had here, so it is declared as a plain
+  ''' interface.
+  ''' </summary>
+  Public Interface IDynamicCapture2
+  End Interface
+
+  ''' <summary>
   ''' The type is matched to the COM type library by this GUID, so the GUID must not change.
   ''' </summary>
   <ComImport()>
