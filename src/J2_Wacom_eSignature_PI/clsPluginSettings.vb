@@ -19,19 +19,21 @@ Public Class clsPluginSettings
   Public Property SortOrder As Byte
   Public Property Enabled As Boolean
 
+  Private Shared ReadOnly Serializer As New XmlSerializer(GetType(clsPluginSettings))
+
   ''' <summary>
   ''' An empty string, as the host hands for settings never saved, gives default settings.
   ''' </summary>
   Public Shared Function DeserializeFromXML(xml As String) As clsPluginSettings
     If xml = "" Then Return New clsPluginSettings
     Using r As New StringReader(xml)
-      Return CType(New XmlSerializer(GetType(clsPluginSettings)).Deserialize(r), clsPluginSettings)
+      Return CType(Serializer.Deserialize(r), clsPluginSettings)
     End Using
   End Function
 
   Public Function SerializeToXML() As String
     Using w As New StringWriter
-      Call New XmlSerializer(GetType(clsPluginSettings)).Serialize(w, Me)
+      Serializer.Serialize(w, Me)
       Return w.ToString
     End Using
   End Function
