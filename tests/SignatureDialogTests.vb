@@ -10,8 +10,10 @@ Public Class SignatureDialogTests
 
   <Fact>
   Public Sub DoneReturnsTheCroppedSignature()
+    Dim dialog As Form = Nothing
     Dim data As clsESignatureData = Drive(AddressOf New PI().GetESignature,
       Sub(f)
+        dialog = f
         Find(Of PictureBox)(f, "sigImage").Image = Signature()
         Find(Of TextBox)(f, "txtSignatory").Text = "Jane Doe"
         Find(Of Button)(f, "btnDone").PerformClick()
@@ -20,6 +22,7 @@ Public Class SignatureDialogTests
     Assert.Equal(New Size(20, 10), data.CanvasSize)
     Assert.Equal(New Size(20, 10), data.ESignatureImage.Size)
     Assert.Equal(255, CType(data.ESignatureImage, Bitmap).GetPixel(0, 0).A)
+    Assert.True(dialog.IsDisposed)
   End Sub
 
   <Fact>

@@ -19,10 +19,11 @@ Public Class PI
   ''' </summary>
   Public Function GetESignature() As clsESignatureData Implements iESignature.GetESignature
     Dim oSignature As clsESignatureData = Nothing
-    Dim f As New frmCaptureSignature
-    If f.ShowDialog = DialogResult.OK Then
-      oSignature = f.oESignatureData
-    End If
+    Using f As New frmCaptureSignature
+      If f.ShowDialog = DialogResult.OK Then
+        oSignature = f.oESignatureData
+      End If
+    End Using
     Return oSignature
   End Function
   ''' <summary>

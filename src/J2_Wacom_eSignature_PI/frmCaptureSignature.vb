@@ -47,7 +47,11 @@ Public Class frmCaptureSignature
                         ' add the null key since it seems it triggers some assert fault in debug mode if the key is valid
                         Dim imageBytes As Byte() = System.Convert.FromBase64String(signatureObj.RenderBitmap(Nothing, 300, 225, "image/png", 0.5, CType(0, UInt32), CType(16777215, UInt32), 1.0, 1.0, CType(4726784, RBFlags)))
                         ' The previous image is replaced only after a successful render.
-                        Me.sigImage.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(imageBytes)).CropTransparentEdges
+                        Dim decoded As Image = System.Drawing.Image.FromStream(New IO.MemoryStream(imageBytes))
+                        Dim previous As Image = Me.sigImage.Image
+                        Me.sigImage.Image = decoded.CropTransparentEdges
+                        If Me.sigImage.Image IsNot decoded Then decoded.Dispose()
+                        If previous IsNot Nothing Then previous.Dispose()
 
                     Catch ex As ArgumentException
                         Throw New myAppException("Argument error when rendering bitmap!")
