@@ -71,18 +71,19 @@ Namespace NORVORA
     ''' <summary>Crops to the smallest rectangle that holds every pixel that is not fully transparent.</summary>
     <Extension>
     Public Function CropTransparentEdges(img As Image) As Image
-      Dim bmp As New Bitmap(img)
-      Dim left As Integer = bmp.Width, top As Integer = bmp.Height, right As Integer = -1, bottom As Integer = -1
-      For y As Integer = 0 To bmp.Height - 1
-        For x As Integer = 0 To bmp.Width - 1
-          If bmp.GetPixel(x, y).A > 0 Then
-            left = Math.Min(left, x) : right = Math.Max(right, x)
-            top = Math.Min(top, y) : bottom = Math.Max(bottom, y)
-          End If
+      Using bmp As New Bitmap(img)
+        Dim left As Integer = bmp.Width, top As Integer = bmp.Height, right As Integer = -1, bottom As Integer = -1
+        For y As Integer = 0 To bmp.Height - 1
+          For x As Integer = 0 To bmp.Width - 1
+            If bmp.GetPixel(x, y).A > 0 Then
+              left = Math.Min(left, x) : right = Math.Max(right, x)
+              top = Math.Min(top, y) : bottom = Math.Max(bottom, y)
+            End If
+          Next
         Next
-      Next
-      If right < 0 Then Return img
-      Return bmp.Clone(Rectangle.FromLTRB(left, top, right + 1, bottom + 1), bmp.PixelFormat)
+        If right < 0 Then Return img
+        Return bmp.Clone(Rectangle.FromLTRB(left, top, right + 1, bottom + 1), bmp.PixelFormat)
+      End Using
     End Function
   End Module
 
