@@ -45,7 +45,7 @@ Public Class frmCaptureSignature
 
                     Try
                         ' add the null key since it seems it triggers some assert fault in debug mode if the key is valid
-                        Dim imageBytes As Byte() = System.Convert.FromBase64String(signatureObj.RenderBitmap(Nothing, 300, 225, "image/png", 0.5, CType(0, UInt32), CType(16777215, UInt32), 1.0, 1.0, RBFlags.RenderOutputBase64 Or RBFlags.RenderColor32BPP Or RBFlags.RenderEncodeData))
+                        Dim imageBytes As Byte() = System.Convert.FromBase64String(signatureObj.RenderBitmap(Nothing, 300, 225, "image/png", 0.5, 0, 16777215, 1.0, 1.0, RBFlags.RenderOutputBase64 Or RBFlags.RenderColor32BPP Or RBFlags.RenderEncodeData))
                         ' The previous image is replaced only after a successful render.
                         Dim decoded As Image = System.Drawing.Image.FromStream(New IO.MemoryStream(imageBytes))
                         Dim previous As Image = Me.sigImage.Image
